@@ -329,7 +329,7 @@ Partial Public Class Form1
         End With
 
         If ofd.ShowDialog() = DialogResult.OK Then
-            If ofd.FileName = "config.xml" Then
+            If IO.Path.GetFileName(ofd.FileName) = "config.xml" Then
                 MsgBox("The Filename config.xml is not allowed", MsgBoxStyle.Information)
             Else
                 NewDoc.Save(ofd.FileName)

@@ -1,0 +1,3 @@
+Public Class DebugWindow
+
+End Class
