@@ -30,6 +30,7 @@ Module Program
         reader.Start()
         For Each command As String In Commands.GetConsumingEnumerable()
             Dim f As String() = command.Split(" "c)
+            ' A CV scan rate in 0.1 mV/s is its step in uV every 10 ms; an SWV half period is in 0.1 ms.
             Select Case f(0)
                 Case "V?" : Send("SPEStick FW1.0")
                 Case "CV" : Sweep(Field(f, 1), Field(f, 2), Field(f, 3), Field(f, 4), 10, Field(f, 5), Nothing)
