@@ -77,7 +77,7 @@ Public Class ChartArea
         Next
         g.Restore(state)
 
-        Using pen As New Pen(BorderColor) With {.DashStyle = If(BorderDashStyle = ChartDashStyle.Dash, Drawing2D.DashStyle.Dash, Drawing2D.DashStyle.Solid)}
+        Using pen As Pen = Grid.CreatePen(BorderColor, BorderDashStyle)
             g.DrawRectangle(pen, plot.X, plot.Y, plot.Width, plot.Height)
         End Using
     End Sub

@@ -133,7 +133,11 @@ Public Class Grid
     Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
 
     Friend Function CreatePen() As Pen
-        Return New Pen(LineColor) With {.DashStyle = If(LineDashStyle = ChartDashStyle.Dash, Drawing2D.DashStyle.Dash, Drawing2D.DashStyle.Solid)}
+        Return CreatePen(LineColor, LineDashStyle)
+    End Function
+
+    Friend Shared Function CreatePen(color As Color, style As ChartDashStyle) As Pen
+        Return New Pen(color) With {.DashStyle = If(style = ChartDashStyle.Dash, Drawing2D.DashStyle.Dash, Drawing2D.DashStyle.Solid)}
     End Function
 End Class
 
