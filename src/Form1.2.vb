@@ -215,8 +215,8 @@ Partial Public Class Form1
             ' The label holds the running maximum of |setpoint - readback| and is compared against
             ' its own parsed text.
             If Math.Abs(voltsp - voltspo) > Math.Abs(Val(ToolStripStatusLabel_ErrMax.Text)) Then ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltsp - voltspo).ToString
-            ' CV lines add 0.01 each and SW lines add 0.1 each. EstimatedTime must use the same
-            ' units.
+            ' CV lines add 0.01 s each and SW lines one period, 1 / frequency. EstimatedTime must use
+            ' the same units.
             ElapsedTime += 0.01
             Update_Progressbar()
 
@@ -248,7 +248,7 @@ Partial Public Class Form1
                                       Math.Abs(Val(ToolStripStatusLabel_ErrMax.Text)) Then _
             ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltspFE + pusle5mV - voltspRS).ToString
 
-            ElapsedTime += 0.1
+            ElapsedTime += 1 / NumericUpDown_SWV_Freq.Value
             Update_Progressbar()
 
             'Graphing of Data

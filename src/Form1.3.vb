@@ -242,7 +242,7 @@ Partial Public Class Form1
 
         ToolStripProgressBar1.Value = 0
         ' Example: E0=0, E1=500, E2=-500 gives 500 + 1000*2 = 2500 mV.
-        EstimatedTime = NumericUpDown_CV_E1.Value - NumericUpDown_CV_E0.Value + (NumericUpDown_CV_E1.Value - NumericUpDown_CV_E2.Value) * 2
+        EstimatedTime = Math.Abs(NumericUpDown_CV_E1.Value - NumericUpDown_CV_E0.Value) + Math.Abs(NumericUpDown_CV_E1.Value - NumericUpDown_CV_E2.Value) * 2
         ' Span in mV divided by Mv/s = s * Number of Cycles = Combined time
         EstimatedTime = EstimatedTime / NumericUpDown_CV_Slope.Value * NumericUpDown_CV_Cyc.Value
         Debug.Print(EstimatedTime)
@@ -316,7 +316,7 @@ Partial Public Class Form1
         s = s + Chr(13) + Chr(10)
 
         ToolStripProgressBar1.Value = 0
-        EstimatedTime = NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E0.Value + (NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E2.Value) * 2
+        EstimatedTime = Math.Abs(NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E0.Value) + Math.Abs(NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E2.Value) * 2
         ' Span in mV divided by Mv/s = s * Number of Cycles = Combined time
         EstimatedTime = EstimatedTime / NumericUpDown_SWV_Slope.Value * NumericUpDown_SWV_Cyc.Value
         Debug.Print(EstimatedTime)

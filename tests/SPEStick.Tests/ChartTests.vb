@@ -66,8 +66,8 @@ Public Class ChartTests
         Dim lines As String() = IO.File.ReadAllLines(file)
         Assert.Equal(Form.Chart1.Series(2).Name.Replace(vbTab, ";") & ";", lines(0))
         Assert.Equal("Voltage[mV];RAW[nA];Filtered[nA];", lines(1))
-        Assert.Equal(" 1; 110; 110;", lines(2))
-        Assert.Equal(" 20; 300; 300;", lines(21))
+        Assert.Equal("-1;-110;-110;", lines(2))
+        Assert.Equal("-20;-300;-300;", lines(21))
         Assert.Equal(";;;", lines(82))
     End Sub
 
@@ -78,7 +78,7 @@ Public Class ChartTests
         Dim lines As String() = Clipboard.GetText().Split({vbNewLine}, StringSplitOptions.None)
         Assert.Equal(Form.Chart1.Series(2).Name & vbTab, lines(0))
         Assert.Equal("Voltage[mV]" & vbTab & "RAW[nA]" & vbTab & "Filtered[nA]" & vbTab, lines(1))
-        Assert.Equal(" 1" & vbTab & " 110" & vbTab & " 110" & vbTab, lines(2))
+        Assert.Equal("-1" & vbTab & "-110" & vbTab & "-110" & vbTab, lines(2))
     End Sub
 
     <Fact>

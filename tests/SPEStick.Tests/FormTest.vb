@@ -183,12 +183,12 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
-    ''' A short CV measurement: 0 to 20 to -20 and back to 0 mV at 100 mV/s, once.
+    ''' A short CV measurement that sweeps down first: 0 to -20 to 20 and back to 0 mV at 100 mV/s, once.
     ''' </summary>
     Protected Sub MeasureCV()
         Form.NumericUpDown_CV_E0.Value = 0
-        Form.NumericUpDown_CV_E1.Value = 20
-        Form.NumericUpDown_CV_E2.Value = -20
+        Form.NumericUpDown_CV_E1.Value = -20
+        Form.NumericUpDown_CV_E2.Value = 20
         Form.NumericUpDown_CV_Cyc.Value = 1
         Assert.Equal("Measurement done!", Measure())
     End Sub
