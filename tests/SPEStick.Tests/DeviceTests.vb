@@ -77,7 +77,7 @@ Public Class DeviceTests
         Start()
         Connect()
         MeasureCV()
-        ' 0 to -20 to 20 to 0 mV in 1 mV steps; 100 kOhm and 1 uF give E/R + C dE/dt = 10 nA/mV * E -+ 100 nA
+        ' 0 to -20 to 20 to 0 mV in 1 mV steps; 100 kOhm and 1 uF give E/R + C dE/dt = 10 nA/mV * E - 100 nA down, + 100 nA up
         Dim raw As Series = Form.Chart1.Series(1)
         Dim trend As Series = Form.Chart1.Series(2)
         Assert.Equal(80, raw.Points.Count)
