@@ -64,16 +64,17 @@ Module Program
     End Function
 
     ''' <summary>
-    ''' Sweeps E0 to E1 to E2 and back to E0, n times, in steps of the given size (uV), one line
-    ''' each period (ms). A CV sweep has no pulse; an SWV sweep has one (uV) around each step.
+    ''' Sweeps E0 to E1 once, then E1 to E2 and back to E1, n times, in the whole steps of the given
+    ''' size (uV) that fit in each segment, one line each period (ms); the last step of a segment
+    ''' ends on its limit. A CV sweep has no pulse; an SWV sweep has one (uV) around each step.
     ''' </summary>
     Private Sub Sweep(e0 As Double, e1 As Double, e2 As Double, stepSize As Double, period As Double, n As Double, pulse As Double?)
         StopRequested = False
         Dim clock As Stopwatch = Stopwatch.StartNew()
         Dim lines As Integer = 0
         For cycle As Integer = 1 To CInt(n)
-            For Each segment As Double() In {New Double() {e0, e1}, New Double() {e1, e2}, New Double() {e2, e0}}
-                Dim steps As Integer = CInt(Math.Max(1, Math.Round(Math.Abs(segment(1) - segment(0)) / stepSize)))
+            For Each segment As Double() In {New Double() {If(cycle = 1, e0, e1), e1}, New Double() {e1, e2}, New Double() {e2, e1}}
+                Dim steps As Integer = CInt(Math.Floor(Math.Abs(segment(1) - segment(0)) / stepSize))
                 Dim slope As Double = (segment(1) - segment(0)) / steps / period    ' uV/ms = mV/s
                 For k As Integer = 1 To steps
                     lines += 1

@@ -68,7 +68,7 @@ Public Class ChartTests
         Assert.Equal("Voltage[mV];RAW[nA];Filtered[nA];", lines(1))
         Assert.Equal("-1;-110;-110;", lines(2))
         Assert.Equal("-20;-300;-300;", lines(21))
-        Assert.Equal(";;;", lines(82))
+        Assert.Equal(";;;", lines(102))
     End Sub
 
     <Fact>

@@ -77,17 +77,17 @@ Public Class DeviceTests
         Start()
         Connect()
         MeasureCV()
-        ' 0 to -20 to 20 to 0 mV in 1 mV steps; 100 kOhm and 1 uF give E/R + C dE/dt = 10 nA/mV * E - 100 nA down, + 100 nA up
+        ' 0 to -20 to 20 to -20 mV in 1 mV steps; 100 kOhm and 1 uF give E/R + C dE/dt = 10 nA/mV * E - 100 nA down, + 100 nA up
         Dim raw As Series = Form.Chart1.Series(1)
         Dim trend As Series = Form.Chart1.Series(2)
-        Assert.Equal(80, raw.Points.Count)
+        Assert.Equal(100, raw.Points.Count)
         Assert.False(raw.Enabled)
         Assert.EndsWith(vbTab & "sample", trend.Name)
         Assert.Equal({-1.0, -110.0}, {raw.Points(0).XValue, raw.Points(0).YValues(0)})
         Assert.Equal({-20.0, -300.0}, {raw.Points(19).XValue, raw.Points(19).YValues(0)})
         Assert.Equal({20.0, 300.0}, {raw.Points(59).XValue, raw.Points(59).YValues(0)})
-        Assert.Equal(79, trend.Points.Count)
-        Assert.Equal({"0", "-100", "0", 100}, {Form.ToolStripStatusLabel_VoltageSet.Text, Form.ToolStripStatusLabel_Current.Text,
+        Assert.Equal(99, trend.Points.Count)
+        Assert.Equal({"-20", "-300", "0", 100}, {Form.ToolStripStatusLabel_VoltageSet.Text, Form.ToolStripStatusLabel_Current.Text,
             Form.ToolStripStatusLabel_ErrMax.Text, CObj(Form.ToolStripProgressBar1.Value)})
     End Sub
 
@@ -105,10 +105,10 @@ Public Class DeviceTests
         ' Steps of 5 mV; a 2 mV pulse each way gives 4 mV / 100 kOhm = 40 nA between the two currents
         Dim raw As Series = Form.Chart1.Series(1)
         Assert.StartsWith("RawSWV (SR: 100 F: 20 Ep: 2)", raw.Name)
-        Assert.Equal({5.0, 10.0, 15.0, 20.0, 15.0, 10.0, 5.0, 0.0, -5.0, -10.0, -15.0, -20.0, -15.0, -10.0, -5.0, 0.0},
+        Assert.Equal({5.0, 10.0, 15.0, 20.0, 15.0, 10.0, 5.0, 0.0, -5.0, -10.0, -15.0, -20.0, -15.0, -10.0, -5.0, 0.0, 5.0, 10.0, 15.0, 20.0},
             raw.Points.Select(Function(p) p.XValue))
         Assert.All(raw.Points, Sub(p) Assert.InRange(p.YValues(0), 39, 41))
-        Assert.Equal("0", Form.ToolStripStatusLabel_VoltageSet.Text)
+        Assert.Equal("20", Form.ToolStripStatusLabel_VoltageSet.Text)
         Assert.InRange(CInt(Form.ToolStripStatusLabel_ErrMax.Text), 0, 1)
         Assert.Equal(100, Form.ToolStripProgressBar1.Value)
     End Sub

@@ -183,7 +183,7 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
-    ''' A short CV measurement that sweeps down first: 0 to -20 to 20 and back to 0 mV at 100 mV/s, once.
+    ''' A short CV measurement that sweeps down first: 0 to -20, then to 20 and back to -20 mV at 100 mV/s, once.
     ''' </summary>
     Protected Sub MeasureCV()
         Form.NumericUpDown_CV_E0.Value = 0
