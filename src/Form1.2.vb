@@ -7,10 +7,10 @@ Partial Public Class Form1
 
 
     Private Sub ConnectSPEStat()
-        ' An open port without a version reply also returns here, and the button keeps saying
-        ' "Connect".
+        ' A port left open by an attempt without a version reply is closed, so that this one
+        ' tries again, on the port chosen now.
         If SerialPort1.IsOpen = True Then
-            Return
+            SerialPort1.Close()
         End If
         Try
             If ToolStripComboBox_Ports.Text = "" Then
@@ -171,21 +171,26 @@ Partial Public Class Form1
         Dim start As Date
         Dim i As Integer
 
-        While True
-            Dim curr As String = receiver
-            ' InStr is 1-based, so ln is the count of characters up to and including the LF. For
-            ' "CV…\nSP", the first line keeps its LF and the "SP" fragment waits in receiver for
-            ' the next tick.
-            Dim ln As Integer = InStr(curr, vbLf)
-            If ln = 0 Then Exit While
+        Try
+            While True
+                Dim curr As String = receiver
+                ' InStr is 1-based, so ln is the count of characters up to and including the LF. For
+                ' "CV…\nSP", the first line keeps its LF and the "SP" fragment waits in receiver for
+                ' the next tick. The line leaves receiver before it is parsed, so data that a nested
+                ' tick appends stays, and a line that fails to parse is not read again.
+                Dim ln As Integer = InStr(curr, vbLf)
+                If ln = 0 Then Exit While
 
-            i = 100
-            ParseLine(curr.Substring(0, ln))
-            receiver = curr.Substring(ln)
-        End While
+                i = 100
+                receiver = curr.Substring(ln)
+                ParseLine(curr.Substring(0, ln))
+            End While
+        Finally
+            ' Reset even when ParseLine throws, so that later ticks still parse.
+            ReceivedFlag = False
+        End Try
 
         Dim actualwaittime As TimeSpan = start - Date.Now
-        ReceivedFlag = False
     End Sub
 
     Private Sub ParseLine(rxLine As String)

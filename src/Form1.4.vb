@@ -294,6 +294,7 @@ Partial Public Class Form1
 
         control.DrawToBitmap(bmp, control.DisplayRectangle)
         bmp.Save(file, System.Drawing.Imaging.ImageFormat.Png)
+        bmp.Dispose()
     End Sub
     Private Sub ToolStripButton_CSV_Click(sender As Object, e As EventArgs) Handles ToolStripButton_CSV.Click
         Export_CSV()

@@ -34,6 +34,23 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub ConnectGetsPastAReplyThatFailedOrNeverCame()
+        Start()
+        ' A firmware reply too short for its version field makes ParseLine throw out of a tick of the timer (which
+        ' Mono's timer then fires no more, so the tick is called here); the lines after it are still read.
+        Dim member As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(Form1).GetField("receiver", member).SetValue(Form, "SPE" & vbLf)
+        Dim thrown As Exception = Assert.Throws(Of Reflection.TargetInvocationException)(
+            Sub() GetType(Form1).GetMethod("Timer1_Tick", member).Invoke(Form, {Form.Timer1, EventArgs.Empty}))
+        Assert.IsType(Of ArgumentOutOfRangeException)(thrown.InnerException)
+        ' A connect whose "V?" got no reply leaves the port open and the button on Connect; Connect tries again.
+        Form.SerialPort1.PortName = Port
+        Form.SerialPort1.Open()
+        Connect()
+        Assert.Equal("SPEStick connected, Firmware: 1.0", Form.ToolStripStatusLabel_Connection.Text)
+    End Sub
+
+    <Fact>
     Public Sub DisconnectClosesThePort()
         Start()
         Connect()
