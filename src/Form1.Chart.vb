@@ -47,13 +47,13 @@ Partial Public Class Form1
     Private Sub ChartDrawTrendlines()
 
         Dim i As Integer
-        Dim selser As Integer
+        Dim seriesCount As Integer
 
-        selser = Chart1.Series.Count
+        seriesCount = Chart1.Series.Count
         ' With zero or one series there is only the placeholder and no pair to filter.
-        If selser <= 1 Then Exit Sub
+        If seriesCount <= 1 Then Exit Sub
 
-        For i = 1 To selser - 1 Step 2
+        For i = 1 To seriesCount - 1 Step 2
             Call ChartDrawTrendline(i)
         Next i
 
@@ -157,7 +157,7 @@ Partial Public Class Form1
         Chart_FitXAxis()
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown_Filter.ValueChanged
+    Private Sub NumericUpDown_Filter_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown_Filter.ValueChanged
         ChartDrawTrendlines()
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public Class Form1
 
     Private Sub DisconnectSPEStat()
         SerialPort1.Close()
-        ShowConnectioStatus("SPEStick not connected")
+        ShowConnectionStatus("SPEStick not connected")
         ToolStripButton1.Text = "Connect"
         FlagSPEStick_connected = False
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class Form1
         Load_Defaults_CV()
         Load_Defaults_SWV()
 
-        ShowConnectioStatus("SPEStick not connected")
+        ShowConnectionStatus("SPEStick not connected")
         Config_Chart() 'defaults for diagram
         ToolStripButton_Stop.Enabled = False
         Timer1.Interval = 100
@@ -242,16 +242,16 @@ Partial Public Class Form1
             ' The shown and plotted SWV current is reverse minus forward.
             ToolStripStatusLabel_Current.Text = CurrentRS - CurrentFE
 
-            Dim pusle5mV As Integer = Convert.ToInt32(NumericUpDown_SWV_PulseSize.Value)
+            Dim pulsemV As Integer = Convert.ToInt32(NumericUpDown_SWV_PulseSize.Value)
 
             ' The reverse readback is expected at RS + pulse and the forward one at RS - pulse.
             ' For example, RS=200, pulse=25, RE=226 gives an error of 1.
-            If Math.Abs(voltspRE - pusle5mV - voltspRS) >
+            If Math.Abs(voltspRE - pulsemV - voltspRS) >
                                       Math.Abs(Val(ToolStripStatusLabel_ErrMax.Text)) Then _
-            ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltspRE - pusle5mV - voltspRS).ToString
-            If Math.Abs(voltspFE + pusle5mV - voltspRS) >
+            ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltspRE - pulsemV - voltspRS).ToString
+            If Math.Abs(voltspFE + pulsemV - voltspRS) >
                                       Math.Abs(Val(ToolStripStatusLabel_ErrMax.Text)) Then _
-            ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltspFE + pusle5mV - voltspRS).ToString
+            ToolStripStatusLabel_ErrMax.Text = Math.Abs(voltspFE + pulsemV - voltspRS).ToString
 
             ElapsedTime += 1 / NumericUpDown_SWV_Freq.Value
             Update_Progressbar()
@@ -265,7 +265,7 @@ Partial Public Class Form1
         If rxLine.Substring(0, 3) = "SPE" Then
             ' The firmware text is expected at characters 11-13, so the reply must be at least 14
             ' characters long.
-            ShowConnectioStatus("SPEStick connected, Firmware: " & rxLine.Substring(11, 3))
+            ShowConnectionStatus("SPEStick connected, Firmware: " & rxLine.Substring(11, 3))
             FlagSPEStick_connected = True
             ToolStripButton1.Text = "Disconnect"
         End If
@@ -304,7 +304,7 @@ Partial Public Class Form1
 
     Private Sub Btn_cv_save_Click(sender As Object, e As EventArgs) Handles Btn_cv_save.Click
         ' The timestamped default name keeps successive saves from overwriting each other.
-        Dim ofd = New SaveFileDialog With {
+        Dim sfd = New SaveFileDialog With {
             .Filter = "XML-File | *.cv",
             .RestoreDirectory = True,
             .InitialDirectory = My.Application.Info.DirectoryPath & "\user_settings",
@@ -333,11 +333,11 @@ Partial Public Class Form1
 
         End With
 
-        If ofd.ShowDialog() = DialogResult.OK Then
-            If IO.Path.GetFileName(ofd.FileName) = "config.xml" Then
+        If sfd.ShowDialog() = DialogResult.OK Then
+            If IO.Path.GetFileName(sfd.FileName) = "config.xml" Then
                 MsgBox("The Filename config.xml is not allowed", MsgBoxStyle.Information)
             Else
-                NewDoc.Save(ofd.FileName)
+                NewDoc.Save(sfd.FileName)
             End If
         End If
     End Sub

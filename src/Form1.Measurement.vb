@@ -5,8 +5,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim d As Boolean
-    Dim f As Integer
+    Dim ColorIndex As Integer
 
 #Region "Save / Load Functions"
 
@@ -206,24 +205,24 @@ Partial Public Class Form1
 
         'Prepare Message for UART
         Dim s As String
-        Dim stempInput As String
+        Dim description As String
 
-        stempInput = ""
+        description = ""
 
         'Com Message
-        stempInput = stempInput + "CV: "
-        stempInput = stempInput + TextBox_MName.Text + Chr(13) + Chr(10)                        'New Line
-        stempInput = stempInput + "E0: " + Str(NumericUpDown_CV_E0.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        stempInput = stempInput + "E1: " + Str(NumericUpDown_CV_E1.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        stempInput = stempInput + "E2: " + Str(NumericUpDown_CV_E2.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        stempInput = stempInput + "SR: " + Str(NumericUpDown_CV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)           'New Line
-        stempInput = stempInput + "Cycles: " + Str(NumericUpDown_CV_Cyc.Value) + Chr(13) + Chr(10)              'New Line
+        description = description + "CV: "
+        description = description + TextBox_MName.Text + Chr(13) + Chr(10)                        'New Line
+        description = description + "E0: " + Str(NumericUpDown_CV_E0.Value) + "mV" + Chr(13) + Chr(10)               'New Line
+        description = description + "E1: " + Str(NumericUpDown_CV_E1.Value) + "mV" + Chr(13) + Chr(10)               'New Line
+        description = description + "E2: " + Str(NumericUpDown_CV_E2.Value) + "mV" + Chr(13) + Chr(10)               'New Line
+        description = description + "SR: " + Str(NumericUpDown_CV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)           'New Line
+        description = description + "Cycles: " + Str(NumericUpDown_CV_Cyc.Value) + Chr(13) + Chr(10)              'New Line
 
         'Write to UART and Display it
         ButtonsEnable(False)
         s = "CV"
 
-        stempInput = stempInput + DateTime.Now.ToString
+        description = description + DateTime.Now.ToString
         ' The Chr(9) tabs in the series name are part of the legend text.
         ChartAddSeries("CV (SR:" + Str(NumericUpDown_CV_Slope.Value) + ") " + Chr(9) + DateTime.Now.ToString + " " + Chr(9) + TextBox_MName.Text)
         ToolStripStatusLabel_ErrMax.Text = "0"
@@ -279,27 +278,27 @@ Partial Public Class Form1
         End If
 
         'Prepare Message for UART
-        Dim stempInput As String
+        Dim description As String
         Dim s As String
 
         'Com Message
-        stempInput = ""
+        description = ""
 
-        stempInput = stempInput + "SWV: "
-        stempInput = stempInput + TextBox_MName.Text + Chr(13) + Chr(10)
-        stempInput = stempInput + "E0: " + Str(NumericUpDown_SWV_E0.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        stempInput = stempInput + "E1: " + Str(NumericUpDown_SWV_E1.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        stempInput = stempInput + "E2: " + Str(NumericUpDown_SWV_E2.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        stempInput = stempInput + "SR: " + Str(NumericUpDown_SWV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)                    'New Line
-        stempInput = stempInput + "F: " + Str(NumericUpDown_SWV_Freq.Value) + "Hz" + Chr(13) + Chr(10)                        'New Line
-        stempInput = stempInput + "PS: " + Str(NumericUpDown_SWV_PulseSize.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        stempInput = stempInput + "Cycles: " + Str(NumericUpDown_SWV_Cyc.Value) + Chr(13) + Chr(10)                            'New Line
+        description = description + "SWV: "
+        description = description + TextBox_MName.Text + Chr(13) + Chr(10)
+        description = description + "E0: " + Str(NumericUpDown_SWV_E0.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
+        description = description + "E1: " + Str(NumericUpDown_SWV_E1.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
+        description = description + "E2: " + Str(NumericUpDown_SWV_E2.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
+        description = description + "SR: " + Str(NumericUpDown_SWV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)                    'New Line
+        description = description + "F: " + Str(NumericUpDown_SWV_Freq.Value) + "Hz" + Chr(13) + Chr(10)                        'New Line
+        description = description + "PS: " + Str(NumericUpDown_SWV_PulseSize.Value) + "mV" + Chr(13) + Chr(10)               'New Line
+        description = description + "Cycles: " + Str(NumericUpDown_SWV_Cyc.Value) + Chr(13) + Chr(10)                            'New Line
 
         'Write to UART and Display it
         ButtonsEnable(False)
         s = "SW"
 
-        stempInput = stempInput + DateTime.Now.ToString
+        description = description + DateTime.Now.ToString
         ChartAddSeries("SWV (SR:" + Str(NumericUpDown_SWV_Slope.Value) + " F:" + Str(NumericUpDown_SWV_Freq.Value) + " Ep:" + Str(NumericUpDown_SWV_PulseSize.Value) + ") " + Chr(9) + DateTime.Now.ToString + " " + Chr(9) + TextBox_MName.Text)
         ToolStripStatusLabel_ErrMax.Text = "0"
 
@@ -391,7 +390,7 @@ Partial Public Class Form1
 
     Private Function GetNextColor() As System.Drawing.Color
 
-        ' Nine slots are declared but only 0 to 7 are filled, and f never reaches 8.
+        ' Nine slots are declared but only 0 to 7 are filled, and ColorIndex never reaches 8.
         Dim ColArray(8) As Color
         ColArray(0) = Color.FromArgb(255, 0, 0)       '  Red
         ColArray(1) = Color.FromArgb(0, 255, 0)       '  Green
@@ -403,9 +402,9 @@ Partial Public Class Form1
         ColArray(7) = Color.FromArgb(148, 139, 61)    '  Colorblind Palette Gold
 
         Dim col As Color
-        col = ColArray(f)
-        ' And 7 wraps f from 7 back to 0, so colours repeat every eight series.
-        f = (f + 1) And 7
+        col = ColArray(ColorIndex)
+        ' And 7 wraps ColorIndex from 7 back to 0, so colours repeat every eight series.
+        ColorIndex = (ColorIndex + 1) And 7
 
         Return col
     End Function

@@ -50,7 +50,7 @@ Partial Public Class Form1
     ''' This sets a control's text, so calls coming from a SerialPort event, which runs off the UI
     ''' thread, must go through Invoke.
     ''' </summary>
-    Private Sub ShowConnectioStatus(Status As String)
+    Private Sub ShowConnectionStatus(Status As String)
         ToolStripStatusLabel_Connection.Text = Status
     End Sub
 
