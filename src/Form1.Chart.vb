@@ -68,22 +68,16 @@ Partial Public Class Form1
         Dim pnum As Integer
         Dim volt As Long
         Dim curr As Long
-        Dim filt As Integer
-        Dim p As DataVisualization.Charting.SeriesCollection
-        Dim p2 As DataVisualization.Charting.DataPointCollection
+        Dim points As DataVisualization.Charting.DataPointCollection
 
-        filt = NumericUpDown_Filter.Value
-        p = Chart1.Series
-        p2 = p(sernum).Points
-        pnum = p2.Count - 1
-
-        If filt > pnum Then filt = pnum
+        points = Chart1.Series(sernum).Points
+        pnum = points.Count - 1
 
         For i = 0 To pnum
 
             ' volt and curr are Long, so both values are rounded to whole numbers, e.g. 12.6
             ' becomes 13.
-            volt = p2(i).XValue
+            volt = points(i).XValue
             curr = CalcMean(sernum, i)
 
             ' The trend series only grows here. Existing points are overwritten in place, so
@@ -95,8 +89,6 @@ Partial Public Class Form1
             Chart1.Series(sernum + 1).Points.Item(i).YValues(0) = curr
 
         Next i
-        p2 = Nothing
-        p = Nothing
 
     End Sub
 #End Region

@@ -129,8 +129,7 @@ Partial Public Class Form1
     Private Function ReadConfigFile() As XDocument
         ' The path is relative to the working directory, unlike user_settings, which is built from
         ' the application folder.
-        Dim xmlDoc As XDocument = XDocument.Load("config\config.xml")
-        Return xmlDoc
+        Return XDocument.Load("config\config.xml")
     End Function
 
     Private Sub SaveConfigFile(ByVal sParameter As String, ByVal sValue As String)
@@ -155,11 +154,9 @@ Partial Public Class Form1
     Dim ReceivedFlag As Boolean
     Dim ReceiveCounter As Integer
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        Dim result As String
         If SerialPort1.IsOpen Then
-            result = SerialPort1.ReadExisting
             ' ReadExisting may return partial lines, so data is buffered until an LF arrives.
-            receiver += result
+            receiver += SerialPort1.ReadExisting
         End If
 
         ' A modal message box shown while a line is parsed keeps pumping messages, so this tick
@@ -167,9 +164,6 @@ Partial Public Class Form1
         ' call splits lines.
         If ReceivedFlag Then Exit Sub 'ParseLine is already running
         ReceivedFlag = True
-
-        Dim start As Date
-        Dim i As Integer
 
         Try
             While True
@@ -181,7 +175,6 @@ Partial Public Class Form1
                 Dim ln As Integer = InStr(curr, vbLf)
                 If ln = 0 Then Exit While
 
-                i = 100
                 receiver = curr.Substring(ln)
                 ParseLine(curr.Substring(0, ln))
             End While
@@ -189,8 +182,6 @@ Partial Public Class Form1
             ' Reset even when ParseLine throws, so that later ticks still parse.
             ReceivedFlag = False
         End Try
-
-        Dim actualwaittime As TimeSpan = start - Date.Now
     End Sub
 
     Private Sub ParseLine(rxLine As String)

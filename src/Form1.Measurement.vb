@@ -151,8 +151,7 @@ Partial Public Class Form1
         SendLines = SendLines + 1
         ' The fifth call prefixes "00005:". s is appended as is, so it must carry its own line
         ' break.
-        Dim NumStr As String = String.Format("{0}", SendLines.ToString("00000:"))
-        DebugWindow.TextBox_Debug_Transmitt.AppendText(NumStr + s)
+        DebugWindow.TextBox_Debug_Transmitt.AppendText(SendLines.ToString("00000:") + s)
 
     End Sub
 
@@ -165,8 +164,7 @@ Partial Public Class Form1
     Private Sub Print_DebugWindow_Receive(ByVal s As String)
 
         ReceivedLines = ReceivedLines + 1
-        Dim NumStr As String = String.Format("{0}", ReceivedLines.ToString("00000:"))
-        DebugWindow.TextBox_Receive.AppendText(NumStr + s)
+        DebugWindow.TextBox_Receive.AppendText(ReceivedLines.ToString("00000:") + s)
 
     End Sub
 
@@ -230,9 +228,9 @@ Partial Public Class Form1
         ' mV times 1000 is sent as an Integer. -200 mV becomes -200000 and goes out as FFFCF2C0;
         ' the Decimal-to-Integer conversion rounds and throws OverflowException outside the
         ' Integer range.
-        s = s + " " + ToHex32((NumericUpDown_CV_E0.Value * 1000))
-        s = s + " " + ToHex32((NumericUpDown_CV_E1.Value * 1000))
-        s = s + " " + ToHex32((NumericUpDown_CV_E2.Value * 1000))
+        s = s + " " + ToHex32(NumericUpDown_CV_E0.Value * 1000)
+        s = s + " " + ToHex32(NumericUpDown_CV_E1.Value * 1000)
+        s = s + " " + ToHex32(NumericUpDown_CV_E2.Value * 1000)
         ' Slope is sent in tenths: 12.5 mV/s becomes 125, sent as 0000007D.
         s = s + " " + ToHex32(NumericUpDown_CV_Slope.Value * 10)
         s = s + " " + ToHex32(NumericUpDown_CV_Cyc.Value)
@@ -302,15 +300,15 @@ Partial Public Class Form1
         ChartAddSeries("SWV (SR:" + Str(NumericUpDown_SWV_Slope.Value) + " F:" + Str(NumericUpDown_SWV_Freq.Value) + " Ep:" + Str(NumericUpDown_SWV_PulseSize.Value) + ") " + Chr(9) + DateTime.Now.ToString + " " + Chr(9) + TextBox_MName.Text)
         ToolStripStatusLabel_ErrMax.Text = "0"
 
-        s = s + " " + ToHex32((NumericUpDown_SWV_E0.Value * 1000))
-        s = s + " " + ToHex32((NumericUpDown_SWV_E1.Value * 1000))
-        s = s + " " + ToHex32((NumericUpDown_SWV_E2.Value * 1000))
+        s = s + " " + ToHex32(NumericUpDown_SWV_E0.Value * 1000)
+        s = s + " " + ToHex32(NumericUpDown_SWV_E1.Value * 1000)
+        s = s + " " + ToHex32(NumericUpDown_SWV_E2.Value * 1000)
         ' Step per period in units of mV*1000: 50 mV/s at 10 Hz gives 5000, sent as 00001388. A
         ' frequency of 0 makes the division throw.
         s = s + " " + ToHex32((NumericUpDown_SWV_Slope.Value * 1000) / NumericUpDown_SWV_Freq.Value)
-        s = s + " " + ToHex32((NumericUpDown_SWV_PulseSize.Value * 1000))
+        s = s + " " + ToHex32(NumericUpDown_SWV_PulseSize.Value * 1000)
         ' 10 Hz gives 500 (000001F4); 3 Hz gives 1666.67, which is rounded to 1667 on conversion.
-        s = s + " " + ToHex32((5000) / NumericUpDown_SWV_Freq.Value)
+        s = s + " " + ToHex32(5000 / NumericUpDown_SWV_Freq.Value)
         s = s + " " + ToHex32(NumericUpDown_SWV_Cyc.Value)
         s = s + Chr(13) + Chr(10)
 
