@@ -5,9 +5,6 @@ Imports System.ComponentModel
 Imports System.Math
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-    'Required by the Windows Form Designer
 
 #Region "PLOT THINGS"
     ''' <summary>

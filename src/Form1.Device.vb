@@ -1,10 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-#Region "Class variables"
-
-#End Region
-
 
     Private Sub ConnectSPEStat()
         ' A port left open by an attempt without a version reply is closed, so that this one

@@ -3,7 +3,6 @@ Imports System.Text
 Imports System.Windows.Forms.DataVisualization.Charting
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Dim ColorIndex As Integer
 
