@@ -169,7 +169,7 @@ Partial Public Class Form1
     End Sub
     Private Sub SendStop()
         If SerialPort1.IsOpen = True Then
-            SerialPort1.Write(Chr(10)) 'abbruch
+            SerialPort1.Write(vbLf) 'abbruch
             Call Print_DebugWindow_Send("\LF" + vbNewLine)
         End If
     End Sub

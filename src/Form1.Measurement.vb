@@ -208,20 +208,20 @@ Partial Public Class Form1
 
         'Com Message
         description = description + "CV: "
-        description = description + TextBox_MName.Text + Chr(13) + Chr(10)                        'New Line
-        description = description + "E0: " + Str(NumericUpDown_CV_E0.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        description = description + "E1: " + Str(NumericUpDown_CV_E1.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        description = description + "E2: " + Str(NumericUpDown_CV_E2.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        description = description + "SR: " + Str(NumericUpDown_CV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)           'New Line
-        description = description + "Cycles: " + Str(NumericUpDown_CV_Cyc.Value) + Chr(13) + Chr(10)              'New Line
+        description = description + TextBox_MName.Text + vbCrLf
+        description = description + "E0: " + Str(NumericUpDown_CV_E0.Value) + "mV" + vbCrLf
+        description = description + "E1: " + Str(NumericUpDown_CV_E1.Value) + "mV" + vbCrLf
+        description = description + "E2: " + Str(NumericUpDown_CV_E2.Value) + "mV" + vbCrLf
+        description = description + "SR: " + Str(NumericUpDown_CV_Slope.Value) + "mV/s" + vbCrLf
+        description = description + "Cycles: " + Str(NumericUpDown_CV_Cyc.Value) + vbCrLf
 
         'Write to UART and Display it
         ButtonsEnable(False)
         s = "CV"
 
         description = description + DateTime.Now.ToString
-        ' The Chr(9) tabs in the series name are part of the legend text.
-        ChartAddSeries("CV (SR:" + Str(NumericUpDown_CV_Slope.Value) + ") " + Chr(9) + DateTime.Now.ToString + " " + Chr(9) + TextBox_MName.Text)
+        ' The tabs in the series name are part of the legend text.
+        ChartAddSeries("CV (SR:" + Str(NumericUpDown_CV_Slope.Value) + ") " + vbTab + DateTime.Now.ToString + " " + vbTab + TextBox_MName.Text)
         ToolStripStatusLabel_ErrMax.Text = "0"
 
         ' mV times 1000 is sent as an Integer. -200 mV becomes -200000 and goes out as FFFCF2C0;
@@ -234,7 +234,7 @@ Partial Public Class Form1
         s = s + " " + ToHex32(NumericUpDown_CV_Slope.Value * 10)
         s = s + " " + ToHex32(NumericUpDown_CV_Cyc.Value)
         ' The full line is "CV" and five 8-digit hex fields separated by spaces, ended by CR LF.
-        s = s + Chr(13) + Chr(10)
+        s = s + vbCrLf
 
         ToolStripProgressBar1.Value = 0
         ' Example: E0=0, E1=500, E2=-500 gives 500 + 1000*2 = 2500 mV.
@@ -282,21 +282,21 @@ Partial Public Class Form1
         description = ""
 
         description = description + "SWV: "
-        description = description + TextBox_MName.Text + Chr(13) + Chr(10)
-        description = description + "E0: " + Str(NumericUpDown_SWV_E0.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        description = description + "E1: " + Str(NumericUpDown_SWV_E1.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        description = description + "E2: " + Str(NumericUpDown_SWV_E2.Value) + "mV" + Chr(13) + Chr(10)                         'New Line
-        description = description + "SR: " + Str(NumericUpDown_SWV_Slope.Value) + "mV/s" + Chr(13) + Chr(10)                    'New Line
-        description = description + "F: " + Str(NumericUpDown_SWV_Freq.Value) + "Hz" + Chr(13) + Chr(10)                        'New Line
-        description = description + "PS: " + Str(NumericUpDown_SWV_PulseSize.Value) + "mV" + Chr(13) + Chr(10)               'New Line
-        description = description + "Cycles: " + Str(NumericUpDown_SWV_Cyc.Value) + Chr(13) + Chr(10)                            'New Line
+        description = description + TextBox_MName.Text + vbCrLf
+        description = description + "E0: " + Str(NumericUpDown_SWV_E0.Value) + "mV" + vbCrLf
+        description = description + "E1: " + Str(NumericUpDown_SWV_E1.Value) + "mV" + vbCrLf
+        description = description + "E2: " + Str(NumericUpDown_SWV_E2.Value) + "mV" + vbCrLf
+        description = description + "SR: " + Str(NumericUpDown_SWV_Slope.Value) + "mV/s" + vbCrLf
+        description = description + "F: " + Str(NumericUpDown_SWV_Freq.Value) + "Hz" + vbCrLf
+        description = description + "PS: " + Str(NumericUpDown_SWV_PulseSize.Value) + "mV" + vbCrLf
+        description = description + "Cycles: " + Str(NumericUpDown_SWV_Cyc.Value) + vbCrLf
 
         'Write to UART and Display it
         ButtonsEnable(False)
         s = "SW"
 
         description = description + DateTime.Now.ToString
-        ChartAddSeries("SWV (SR:" + Str(NumericUpDown_SWV_Slope.Value) + " F:" + Str(NumericUpDown_SWV_Freq.Value) + " Ep:" + Str(NumericUpDown_SWV_PulseSize.Value) + ") " + Chr(9) + DateTime.Now.ToString + " " + Chr(9) + TextBox_MName.Text)
+        ChartAddSeries("SWV (SR:" + Str(NumericUpDown_SWV_Slope.Value) + " F:" + Str(NumericUpDown_SWV_Freq.Value) + " Ep:" + Str(NumericUpDown_SWV_PulseSize.Value) + ") " + vbTab + DateTime.Now.ToString + " " + vbTab + TextBox_MName.Text)
         ToolStripStatusLabel_ErrMax.Text = "0"
 
         s = s + " " + ToHex32(NumericUpDown_SWV_E0.Value * 1000)
@@ -309,7 +309,7 @@ Partial Public Class Form1
         ' 10 Hz gives 500 (000001F4); 3 Hz gives 1666.67, which is rounded to 1667 on conversion.
         s = s + " " + ToHex32(5000 / NumericUpDown_SWV_Freq.Value)
         s = s + " " + ToHex32(NumericUpDown_SWV_Cyc.Value)
-        s = s + Chr(13) + Chr(10)
+        s = s + vbCrLf
 
         ToolStripProgressBar1.Value = 0
         EstimatedTime = Math.Abs(NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E0.Value) + Math.Abs(NumericUpDown_SWV_E1.Value - NumericUpDown_SWV_E2.Value) * 2
