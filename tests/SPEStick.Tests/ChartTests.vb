@@ -1,5 +1,5 @@
 ''' <summary>
-''' The chart's jobs, on the curve of a short CV measurement against the device stand-in.
+''' The chart's features, on the curve of a short CV measurement against the device stand-in.
 ''' </summary>
 Public Class ChartTests
     Inherits FormTest

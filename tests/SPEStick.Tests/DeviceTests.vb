@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs that talk to the device, run against the device stand-in (stubs/with-device).
+''' The features that talk to the device, run against the device stand-in (stubs/with-device).
 ''' </summary>
 Public Class DeviceTests
     Inherits FormTest
